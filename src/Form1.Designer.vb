@@ -34,6 +34,8 @@ Partial Class Form1
         Me.ButtonRelay8 = New System.Windows.Forms.Button()
         Me.ButtonAllOn = New System.Windows.Forms.Button()
         Me.ButtonAllOff = New System.Windows.Forms.Button()
+        Me.Button01010101 = New System.Windows.Forms.Button()
+        Me.Button10101010 = New System.Windows.Forms.Button()
         Me.ComboBoxPortSelect = New System.Windows.Forms.ComboBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.LabelFWVer = New System.Windows.Forms.Label()
@@ -150,6 +152,24 @@ Partial Class Form1
         Me.ButtonAllOff.Text = "All Off"
         Me.ButtonAllOff.UseVisualStyleBackColor = True
         '
+        'Button01010101
+        '
+        Me.Button01010101.Location = New System.Drawing.Point(195, 264)
+        Me.Button01010101.Name = "Button01010101"
+        Me.Button01010101.Size = New System.Drawing.Size(75, 21)
+        Me.Button01010101.TabIndex = 10
+        Me.Button01010101.Text = "01010101"
+        Me.Button01010101.UseVisualStyleBackColor = True
+        '
+        'Button10101010
+        '
+        Me.Button10101010.Location = New System.Drawing.Point(281, 264)
+        Me.Button10101010.Name = "Button10101010"
+        Me.Button10101010.Size = New System.Drawing.Size(75, 21)
+        Me.Button10101010.TabIndex = 11
+        Me.Button10101010.Text = "10101010"
+        Me.Button10101010.UseVisualStyleBackColor = True
+        '
         'ComboBoxPortSelect
         '
         Me.ComboBoxPortSelect.FormattingEnabled = True
@@ -193,6 +213,7 @@ Partial Class Form1
         '
         'RadioButton1
         '
+        Me.RadioButton1.AutoCheck = False
         Me.RadioButton1.AutoSize = True
         Me.RadioButton1.Location = New System.Drawing.Point(111, 32)
         Me.RadioButton1.Name = "RadioButton1"
@@ -204,6 +225,7 @@ Partial Class Form1
         '
         'RadioButton2
         '
+        Me.RadioButton2.AutoCheck = False
         Me.RadioButton2.AutoSize = True
         Me.RadioButton2.Location = New System.Drawing.Point(111, 59)
         Me.RadioButton2.Name = "RadioButton2"
@@ -215,6 +237,7 @@ Partial Class Form1
         '
         'RadioButton3
         '
+        Me.RadioButton3.AutoCheck = False
         Me.RadioButton3.AutoSize = True
         Me.RadioButton3.Location = New System.Drawing.Point(111, 86)
         Me.RadioButton3.Name = "RadioButton3"
@@ -226,6 +249,7 @@ Partial Class Form1
         '
         'RadioButton4
         '
+        Me.RadioButton4.AutoCheck = False
         Me.RadioButton4.AutoSize = True
         Me.RadioButton4.Location = New System.Drawing.Point(111, 113)
         Me.RadioButton4.Name = "RadioButton4"
@@ -237,6 +261,7 @@ Partial Class Form1
         '
         'RadioButton5
         '
+        Me.RadioButton5.AutoCheck = False
         Me.RadioButton5.AutoSize = True
         Me.RadioButton5.Location = New System.Drawing.Point(111, 140)
         Me.RadioButton5.Name = "RadioButton5"
@@ -248,6 +273,7 @@ Partial Class Form1
         '
         'RadioButton6
         '
+        Me.RadioButton6.AutoCheck = False
         Me.RadioButton6.AutoSize = True
         Me.RadioButton6.Location = New System.Drawing.Point(111, 166)
         Me.RadioButton6.Name = "RadioButton6"
@@ -259,6 +285,7 @@ Partial Class Form1
         '
         'RadioButton7
         '
+        Me.RadioButton7.AutoCheck = False
         Me.RadioButton7.AutoSize = True
         Me.RadioButton7.Location = New System.Drawing.Point(111, 193)
         Me.RadioButton7.Name = "RadioButton7"
@@ -270,6 +297,7 @@ Partial Class Form1
         '
         'RadioButton8
         '
+        Me.RadioButton8.AutoCheck = False
         Me.RadioButton8.AutoSize = True
         Me.RadioButton8.Location = New System.Drawing.Point(111, 220)
         Me.RadioButton8.Name = "RadioButton8"
@@ -402,6 +430,8 @@ Partial Class Form1
         Me.Controls.Add(Me.LabelFWVer)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.ComboBoxPortSelect)
+        Me.Controls.Add(Me.Button10101010)
+        Me.Controls.Add(Me.Button01010101)
         Me.Controls.Add(Me.ButtonAllOff)
         Me.Controls.Add(Me.ButtonAllOn)
         Me.Controls.Add(Me.ButtonRelay8)
@@ -429,6 +459,8 @@ Partial Class Form1
     Friend WithEvents ButtonRelay8 As System.Windows.Forms.Button
     Friend WithEvents ButtonAllOn As System.Windows.Forms.Button
     Friend WithEvents ButtonAllOff As System.Windows.Forms.Button
+    Friend WithEvents Button01010101 As System.Windows.Forms.Button
+    Friend WithEvents Button10101010 As System.Windows.Forms.Button
     Friend WithEvents ComboBoxPortSelect As System.Windows.Forms.ComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents LabelFWVer As System.Windows.Forms.Label

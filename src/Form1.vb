@@ -334,7 +334,7 @@ Public Class Form1
     ''' <summary>
     ''' &amp;H5C is sent followed by a pattern byte; &amp;H55 is binary 01010101, as in the name.
     ''' </summary>
-    Private Sub Button01010101_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button01010101_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button01010101.Click
         If USB_PORT.IsOpen = True Then
             SerBuf(0) = &H5C
             SerBuf(1) = &H55
@@ -342,7 +342,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub Button10101010_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10101010_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10101010.Click
         If USB_PORT.IsOpen = True Then
             SerBuf(0) = &H5C
             SerBuf(1) = &HAA

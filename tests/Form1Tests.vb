@@ -54,6 +54,30 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub PatternButtonsSetTheRelays()
+        Using bench As New Bench()
+            Dim panel = bench.Connect()
+            Bench.Control(Of Button)(panel, "Button01010101").PerformClick()
+            Bench.PumpUntil(Function() Bench.Relays(panel) = "10101010")
+            Assert.Equal("10101010", Bench.Relays(panel))
+            Bench.Control(Of Button)(panel, "Button10101010").PerformClick()
+            Bench.PumpUntil(Function() Bench.Relays(panel) = "01010101")
+            Assert.Equal("01010101", Bench.Relays(panel))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InputsOnTogetherShowTogether()
+        Using bench As New Bench("inputs=5")
+            Dim panel = bench.Connect()
+            Dim inputs = Function() String.Concat(Enumerable.Range(1, 8).Select(
+                Function(n) If(Bench.Control(Of RadioButton)(panel, "RadioButton" & n).Checked, "1", "0")))
+            Bench.PumpUntil(Function() inputs() = "10100000")
+            Assert.Equal("10100000", inputs())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ChoosingAModeSetsTheBoards()
         Using bench As New Bench()
             Bench.Control(Of ComboBox)(bench.Connect(), "ComboBox1").SelectedItem = "Auto"
