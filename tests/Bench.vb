@@ -28,6 +28,13 @@ Friend Class Bench
         Return CType(panel.Controls(name), T)
     End Function
 
+    ''' <summary>Clicks the named button, then lets the panel poll until its relay buttons show the states expected.</summary>
+    Public Shared Sub ClickAndExpectRelays(panel As Form, button As String, expected As String)
+        Control(Of Button)(panel, button).PerformClick()
+        PumpUntil(Function() Relays(panel) = expected)
+        Assert.Equal(expected, Relays(panel))
+    End Sub
+
     ''' <summary>The relay buttons, "1" for red and "0" for white, relay 1 first.</summary>
     Public Shared Function Relays(panel As Form) As String
         Return String.Concat(Enumerable.Range(1, 8).Select(Function(n) Control(Of Button)(panel, "ButtonRelay" & n).BackColor).Select(

@@ -7,7 +7,7 @@ Public Class Form1Tests
         Using panel As New USB_RLY16.Form1
             panel.Show()
             Assert.Equal("TSIR34x", panel.Text)
-            Dim ports = CType(panel.Controls("ComboBoxPortSelect"), ComboBox)
+            Dim ports = Bench.Control(Of ComboBox)(panel, "ComboBoxPortSelect")
             Assert.Equal(SerialPort.GetPortNames(), ports.Items.Cast(Of String)().ToArray())
         End Using
     End Sub
@@ -26,16 +26,9 @@ Public Class Form1Tests
     Public Sub EachRelayButtonTogglesItsRelay()
         Using bench As New Bench()
             Dim panel = bench.Connect()
-            Bench.PumpUntil(Function() Bench.Relays(panel) = "00000000")
             For n = 1 To 8
-                Dim button = Bench.Control(Of Button)(panel, "ButtonRelay" & n)
-                Dim expected = "00000000".Remove(n - 1, 1).Insert(n - 1, "1")
-                button.PerformClick()
-                Bench.PumpUntil(Function() Bench.Relays(panel) = expected)
-                Assert.Equal(expected, Bench.Relays(panel))
-                button.PerformClick()
-                Bench.PumpUntil(Function() Bench.Relays(panel) = "00000000")
-                Assert.Equal("00000000", Bench.Relays(panel))
+                Bench.ClickAndExpectRelays(panel, "ButtonRelay" & n, "00000000".Remove(n - 1, 1).Insert(n - 1, "1"))
+                Bench.ClickAndExpectRelays(panel, "ButtonRelay" & n, "00000000")
             Next
         End Using
     End Sub
@@ -44,12 +37,8 @@ Public Class Form1Tests
     Public Sub AllOnAndAllOff()
         Using bench As New Bench()
             Dim panel = bench.Connect()
-            Bench.Control(Of Button)(panel, "ButtonAllOn").PerformClick()
-            Bench.PumpUntil(Function() Bench.Relays(panel) = "11111111")
-            Assert.Equal("11111111", Bench.Relays(panel))
-            Bench.Control(Of Button)(panel, "ButtonAllOff").PerformClick()
-            Bench.PumpUntil(Function() Bench.Relays(panel) = "00000000")
-            Assert.Equal("00000000", Bench.Relays(panel))
+            Bench.ClickAndExpectRelays(panel, "ButtonAllOn", "11111111")
+            Bench.ClickAndExpectRelays(panel, "ButtonAllOff", "00000000")
         End Using
     End Sub
 
@@ -57,12 +46,8 @@ Public Class Form1Tests
     Public Sub PatternButtonsSetTheRelays()
         Using bench As New Bench()
             Dim panel = bench.Connect()
-            Bench.Control(Of Button)(panel, "Button01010101").PerformClick()
-            Bench.PumpUntil(Function() Bench.Relays(panel) = "10101010")
-            Assert.Equal("10101010", Bench.Relays(panel))
-            Bench.Control(Of Button)(panel, "Button10101010").PerformClick()
-            Bench.PumpUntil(Function() Bench.Relays(panel) = "01010101")
-            Assert.Equal("01010101", Bench.Relays(panel))
+            Bench.ClickAndExpectRelays(panel, "Button01010101", "10101010")
+            Bench.ClickAndExpectRelays(panel, "Button10101010", "01010101")
         End Using
     End Sub
 
