@@ -42,6 +42,7 @@ Public Class Form1
             USB_PORT = My.Computer.Ports.OpenSerialPort(ComboBoxPortSelect.Text, 9600, Parity.None, 8, StopBits.Two)
 
         Catch
+            MessageBox.Show("ERROR NO RELAY MODULE FOUND")
             Exit Sub
         End Try
         ' A one-byte Read with no reply throws after 100 ms, which lands in the Catch below.
@@ -72,14 +73,16 @@ Public Class Form1
             SerBuf(0) = GET_FM_VER
             USB_PORT.Write(SerBuf, 0, 1)
 
-            ' ReadTimeout does not bound this loop; it spins until two bytes are buffered.
+            ' Spins until two bytes are buffered; if they take longer than ReadTimeout, it throws
+            ' into the Catch below.
+            Dim deadline As Date = Now.AddMilliseconds(USB_PORT.ReadTimeout)
             While (USB_PORT.BytesToRead < 2)
-
+                If Now > deadline Then Throw New TimeoutException()
             End While
             USB_PORT.Read(SerBuf, 0, 2)
-            ' Only the second reply byte is used. For 23: 23 / 10 = 2.3 and 23 Mod 10 = 3, giving
-            ' "V2.3r3".
-            LabelFWVerValue.Text = "V" & SerBuf(1) / 10 & "r" & SerBuf(1) Mod 10
+            ' Only the second reply byte is used. For 23: 23 \ 10 = 2 and 23 Mod 10 = 3, giving
+            ' "V2r3".
+            LabelFWVerValue.Text = "V" & SerBuf(1) \ 10 & "r" & SerBuf(1) Mod 10
 
 
         Catch ex As Exception
@@ -99,12 +102,11 @@ Public Class Form1
 
         If USB_PORT.IsOpen Then
 
-            ' Drop leftover bytes, such as late sensor text, so the next byte read is the reply to
-            ' this command.
-            USB_PORT.DiscardInBuffer()
-
             'TEST INPUT N
             Try
+                ' Drop leftover bytes, such as late sensor text, so the next byte read is the reply
+                ' to this command. Inside the Try, as a board pulled out makes it throw.
+                USB_PORT.DiscardInBuffer()
 
                 SerBuf(0) = &H4E
                 USB_PORT.Write(SerBuf, 0, 1)
@@ -158,9 +160,9 @@ Public Class Form1
             End Try
 
 
-            USB_PORT.DiscardInBuffer()
             'TEST RELAY
             Try
+                USB_PORT.DiscardInBuffer()
                 SerBuf(0) = &H5B
                 USB_PORT.Write(SerBuf, 0, 1)
                 USB_PORT.Read(SerBuf, 0, 1)

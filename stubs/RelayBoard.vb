@@ -3,8 +3,9 @@
 ''' pseudo-terminal, links a serial-port name to it and answers the panel's commands there, keeping
 ''' its relay states and working mode as the board does. Its arguments: the port name (default
 ''' /dev/ttyUSB0) and the readings that the board presents, as name=value:
-''' coil (tenths of a volt, default 120), fw (firmware version, default 10), inputs (input bits,
-''' default 0, &amp;H05 allowed), temp, humid and light (texts, defaults 25.0, 50 and 300).
+''' coil (tenths of a volt, default 120), fw (firmware version, default 10; left empty, the reply
+''' is the module id alone), inputs (input bits, default 0, &amp;H05 allowed), temp, humid and
+''' light (texts, defaults 25.0, 50 and 300).
 ''' </summary>
 Module RelayBoard
 
@@ -98,7 +99,11 @@ Module RelayBoard
                 Case &H41, &H42
                     mode = command
                 Case &H5A
-                    Send(MODULE_ID, CByte(readings("fw")))
+                    If readings("fw") = "" Then
+                        Send(MODULE_ID)
+                    Else
+                        Send(MODULE_ID, CByte(readings("fw")))
+                    End If
                 Case &H4E
                     Send(CByte(readings("inputs")))
                 Case &H5B

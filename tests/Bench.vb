@@ -50,10 +50,15 @@ Friend Class Bench
         End While
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        panels.ForEach(Sub(panel) panel.Dispose())
+    ''' <summary>Stops the board, as when its cable is pulled out; the port's link stays.</summary>
+    Public Sub PullOut()
         board.Kill()
         board.WaitForExit()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        panels.ForEach(Sub(panel) panel.Dispose())
+        If Not board.HasExited Then PullOut()
         File.Delete(Port)
     End Sub
 

@@ -18,7 +18,24 @@ Public Class Form1Tests
             Dim panel = bench.Connect()
             Assert.Equal("12.5 V", Bench.Control(Of Label)(panel, "LabelCoilVolValue").Text)
             Assert.Equal("Manual", Bench.Control(Of ComboBox)(panel, "ComboBox1").Text)
-            Assert.Equal("V2.3r3", Bench.Control(Of Label)(panel, "LabelFWVerValue").Text)
+            Assert.Equal("V2r3", Bench.Control(Of Label)(panel, "LabelFWVerValue").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFirmwareReplyCutShortIsReported()
+        Using bench As New Bench("coil=125", "fw="), closer As New Timer With {.Interval = 50, .Enabled = True}
+            Dim boxes = 0
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.OfType(Of Form)().Where(Function(f) f.Modal).ToArray()
+                                            boxes += 1
+                                            box.Close()
+                                        Next
+                                    End Sub
+            Dim panel = bench.Connect()
+            Assert.Equal(1, boxes)
+            Assert.Equal("12.5 V", Bench.Control(Of Label)(panel, "LabelCoilVolValue").Text)
+            Assert.Equal("FWVerValue", Bench.Control(Of Label)(panel, "LabelFWVerValue").Text)
         End Using
     End Sub
 
@@ -59,6 +76,17 @@ Public Class Form1Tests
                 Function(n) If(Bench.Control(Of RadioButton)(panel, "RadioButton" & n).Checked, "1", "0")))
             Bench.PumpUntil(Function() inputs() = "10100000")
             Assert.Equal("10100000", inputs())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PollingGoesOnWhenTheBoardIsPulledOut()
+        Using bench As New Bench()
+            Dim panel = bench.Connect()
+            bench.PullOut()
+            Dim later = Now.AddSeconds(1)
+            Bench.PumpUntil(Function() Now > later)
+            Assert.True(panel.Visible)
         End Using
     End Sub
 
