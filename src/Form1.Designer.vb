@@ -49,7 +49,7 @@ Partial Class Form1
         Me.RadioButton6 = New System.Windows.Forms.RadioButton()
         Me.RadioButton7 = New System.Windows.Forms.RadioButton()
         Me.RadioButton8 = New System.Windows.Forms.RadioButton()
-        Me.ComboBox1 = New System.Windows.Forms.ComboBox()
+        Me.ComboBoxMode = New System.Windows.Forms.ComboBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
         Me.LabelCoilVol = New System.Windows.Forms.Label()
@@ -307,15 +307,15 @@ Partial Class Form1
         Me.RadioButton8.Text = "Input8"
         Me.RadioButton8.UseVisualStyleBackColor = True
         '
-        'ComboBox1
+        'ComboBoxMode
         '
-        Me.ComboBox1.FormattingEnabled = True
-        Me.ComboBox1.Items.AddRange(New Object() {"Manual", "Auto"})
-        Me.ComboBox1.Location = New System.Drawing.Point(281, 68)
-        Me.ComboBox1.Name = "ComboBox1"
-        Me.ComboBox1.Size = New System.Drawing.Size(90, 20)
-        Me.ComboBox1.TabIndex = 28
-        Me.ComboBox1.Text = "Select Mode"
+        Me.ComboBoxMode.FormattingEnabled = True
+        Me.ComboBoxMode.Items.AddRange(New Object() {"Manual", "Auto"})
+        Me.ComboBoxMode.Location = New System.Drawing.Point(281, 68)
+        Me.ComboBoxMode.Name = "ComboBoxMode"
+        Me.ComboBoxMode.Size = New System.Drawing.Size(90, 20)
+        Me.ComboBoxMode.TabIndex = 28
+        Me.ComboBoxMode.Text = "Select Mode"
         '
         'Label3
         '
@@ -417,7 +417,7 @@ Partial Class Form1
         Me.Controls.Add(Me.LabelHumidity)
         Me.Controls.Add(Me.LabelCoilVol)
         Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.ComboBox1)
+        Me.Controls.Add(Me.ComboBoxMode)
         Me.Controls.Add(Me.RadioButton8)
         Me.Controls.Add(Me.RadioButton7)
         Me.Controls.Add(Me.RadioButton6)
@@ -474,7 +474,7 @@ Partial Class Form1
     Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton7 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton8 As System.Windows.Forms.RadioButton
-    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBoxMode As System.Windows.Forms.ComboBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents LabelCoilVol As System.Windows.Forms.Label

@@ -63,10 +63,10 @@ Public Class Form1
             ' Replies other than &H41 or &H42 leave the mode box unchanged. Setting Text to a
             ' listed item can raise SelectedIndexChanged, which sends that mode byte back.
             If SerBuf(0) = &H41 Then
-                ComboBox1.Text = "Auto"
+                ComboBoxMode.Text = "Auto"
             End If
             If SerBuf(0) = &H42 Then
-                ComboBox1.Text = "Manual"
+                ComboBoxMode.Text = "Manual"
             End If
 
             'Read FW version
@@ -373,19 +373,19 @@ Public Class Form1
     End Sub
 
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
+    Private Sub ComboBoxMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxMode.SelectedIndexChanged
 
         ' Mode changes are sent only while a port is open.
         If Not USB_PORT.IsOpen Then
             Exit Sub
         End If
 
-        If ComboBox1.Text = "Manual" Then
+        If ComboBoxMode.Text = "Manual" Then
             SerBuf(0) = &H42
             USB_PORT.Write(SerBuf, 0, 1) 'ser_write - send byte over serial port
 
         End If
-        If ComboBox1.Text = "Auto" Then
+        If ComboBoxMode.Text = "Auto" Then
             SerBuf(0) = &H41
             USB_PORT.Write(SerBuf, 0, 1) 'ser_write - send byte over serial port
 

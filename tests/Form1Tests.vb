@@ -17,7 +17,7 @@ Public Class Form1Tests
         Using bench As New Bench("coil=125", "fw=23")
             Dim panel = bench.Connect()
             Assert.Equal("12.5 V", Bench.Control(Of Label)(panel, "LabelCoilVolValue").Text)
-            Assert.Equal("Manual", Bench.Control(Of ComboBox)(panel, "ComboBox1").Text)
+            Assert.Equal("Manual", Bench.Control(Of ComboBox)(panel, "ComboBoxMode").Text)
             Assert.Equal("V2r3", Bench.Control(Of Label)(panel, "LabelFWVerValue").Text)
         End Using
     End Sub
@@ -93,10 +93,10 @@ Public Class Form1Tests
     <Fact>
     Public Sub ChoosingAModeSetsTheBoards()
         Using bench As New Bench()
-            Bench.Control(Of ComboBox)(bench.Connect(), "ComboBox1").SelectedItem = "Auto"
-            Assert.Equal("Auto", Bench.Control(Of ComboBox)(bench.Connect(), "ComboBox1").Text)
-            Bench.Control(Of ComboBox)(bench.Connect(), "ComboBox1").SelectedItem = "Manual"
-            Assert.Equal("Manual", Bench.Control(Of ComboBox)(bench.Connect(), "ComboBox1").Text)
+            Bench.Control(Of ComboBox)(bench.Connect(), "ComboBoxMode").SelectedItem = "Auto"
+            Assert.Equal("Auto", Bench.Control(Of ComboBox)(bench.Connect(), "ComboBoxMode").Text)
+            Bench.Control(Of ComboBox)(bench.Connect(), "ComboBoxMode").SelectedItem = "Manual"
+            Assert.Equal("Manual", Bench.Control(Of ComboBox)(bench.Connect(), "ComboBoxMode").Text)
         End Using
     End Sub
 
