@@ -356,7 +356,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelTemperature.Click
+    Private Sub LabelTemperature_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelTemperature.Click
 
     End Sub
 
@@ -453,11 +453,11 @@ Public Class Form1
     Private Sub TextBoxDcIn_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub Label5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelCoilVol.Click
+    Private Sub LabelCoilVol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelCoilVol.Click
 
     End Sub
 
-    Private Sub Label6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelHumidity.Click
+    Private Sub LabelHumidity_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelHumidity.Click
 
     End Sub
 End Class
